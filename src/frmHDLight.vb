@@ -220,6 +220,7 @@ ReadData_Error:
                     lstArray0.Items.Clear()
 
                     fsw0 = New IO.FileSystemWatcher
+                    fsw0.SynchronizingObject = Me
                     fsw0.Path = strPath
                     ' An empty Filter watches every file. IncludeSubdirectories extends the watch
                     ' to the whole drive tree.
@@ -278,6 +279,7 @@ ReadData_Error:
                     lstArray1.Items.Clear()
 
                     fsw1 = New IO.FileSystemWatcher
+                    fsw1.SynchronizingObject = Me
                     fsw1.Path = strPath
                     fsw1.Filter = ""
                     fsw1.IncludeSubdirectories = True
@@ -329,6 +331,7 @@ ReadData_Error:
                     lstArray2.Items.Clear()
 
                     fsw2 = New IO.FileSystemWatcher
+                    fsw2.SynchronizingObject = Me
                     fsw2.Path = strPath
                     fsw2.Filter = ""
                     fsw2.IncludeSubdirectories = True
@@ -378,6 +381,7 @@ ReadData_Error:
                     lstArray3.Items.Clear()
 
                     fsw3 = New IO.FileSystemWatcher
+                    fsw3.SynchronizingObject = Me
                     fsw3.Path = strPath
                     fsw3.Filter = ""
                     fsw3.IncludeSubdirectories = True
@@ -431,6 +435,7 @@ ReadData_Error:
                     lstArrayX.Items.Clear()
 
                     fsw = New IO.FileSystemWatcher
+                    fsw.SynchronizingObject = Me
                     fsw.Path = strPath
                     fsw.Filter = ""
                     fsw.IncludeSubdirectories = True
@@ -481,6 +486,7 @@ ReadData_Error:
                     lstArray4.Items.Clear()
 
                     fsw4 = New IO.FileSystemWatcher
+                    fsw4.SynchronizingObject = Me
                     fsw4.Path = strPath
                     fsw4.Filter = ""
                     fsw4.IncludeSubdirectories = True
@@ -530,6 +536,7 @@ ReadData_Error:
                     lstArray5.Items.Clear()
 
                     fsw5 = New IO.FileSystemWatcher
+                    fsw5.SynchronizingObject = Me
                     fsw5.Path = strPath
                     fsw5.Filter = ""
                     fsw5.IncludeSubdirectories = True
@@ -578,6 +585,7 @@ ReadData_Error:
                     lstArray6.Items.Clear()
 
                     fsw6 = New IO.FileSystemWatcher
+                    fsw6.SynchronizingObject = Me
                     fsw6.Path = strPath
                     fsw6.Filter = ""
                     fsw6.IncludeSubdirectories = True
@@ -626,6 +634,7 @@ ReadData_Error:
                     lstArray7.Items.Clear()
 
                     fsw7 = New IO.FileSystemWatcher
+                    fsw7.SynchronizingObject = Me
                     fsw7.Path = strPath
                     fsw7.Filter = ""
                     fsw7.IncludeSubdirectories = True
@@ -674,6 +683,7 @@ ReadData_Error:
                     lstArray8.Items.Clear()
 
                     fsw8 = New IO.FileSystemWatcher
+                    fsw8.SynchronizingObject = Me
                     fsw8.Path = strPath
                     fsw8.Filter = ""
                     fsw8.IncludeSubdirectories = True
@@ -722,6 +732,7 @@ ReadData_Error:
                     lstArray9.Items.Clear()
 
                     fsw9 = New IO.FileSystemWatcher
+                    fsw9.SynchronizingObject = Me
                     fsw9.Path = strPath
                     fsw9.Filter = ""
                     fsw9.IncludeSubdirectories = True
@@ -1239,6 +1250,7 @@ ReadData_Error:
                     ListBoxWatcherLog.Items.Clear()
 
                     fsw = New IO.FileSystemWatcher
+                    fsw.SynchronizingObject = Me
                     fsw.Path = myStartFolder
                     fsw.Filter = ""
                     fsw.IncludeSubdirectories = True
@@ -1379,6 +1391,7 @@ ReadData_Error:
         On Error GoTo OnChangeError
 LogOnChange:
         Label1.BackColor = Color.Red
+        Label1.Refresh()
         Dim myStartFolder As String
         myStartFolder = System.Windows.Forms.Application.StartupPath
         niMain.Icon = New Icon(myStartFolder & "\redico.ico")
@@ -1411,66 +1424,77 @@ OnChangeError:
     ''' </summary>
     Private Sub OnChangeArray0(ByVal sender As Object, ByVal e As System.IO.FileSystemEventArgs)
         lblLightArray0.BackColor = Color.Red
+        lblLightArray0.Refresh()
         lstArray0.Items.Add(String.Format("{0} - {1} - {2}", DateTime.Now.ToString, e.ChangeType.ToString, e.FullPath))
         Thread.Sleep(500)
         lblLightArray0.BackColor = Color.Black
     End Sub
     Private Sub OnChangeArray1(ByVal sender As Object, ByVal e As System.IO.FileSystemEventArgs)
         lblLightArray1.BackColor = Color.Red
+        lblLightArray1.Refresh()
         lstArray1.Items.Add(String.Format("{0} - {1} - {2}", DateTime.Now.ToString, e.ChangeType.ToString, e.FullPath))
         Thread.Sleep(500)
         lblLightArray1.BackColor = Color.Black
     End Sub
     Private Sub OnChangeArray2(ByVal sender As Object, ByVal e As System.IO.FileSystemEventArgs)
         lblLightArray2.BackColor = Color.Red
+        lblLightArray2.Refresh()
         lstArray2.Items.Add(String.Format("{0} - {1} - {2}", DateTime.Now.ToString, e.ChangeType.ToString, e.FullPath))
         Thread.Sleep(500)
         lblLightArray2.BackColor = Color.Black
     End Sub
     Private Sub OnChangeArray3(ByVal sender As Object, ByVal e As System.IO.FileSystemEventArgs)
         lblLightArray3.BackColor = Color.Red
+        lblLightArray3.Refresh()
         lstArray3.Items.Add(String.Format("{0} - {1} - {2}", DateTime.Now.ToString, e.ChangeType.ToString, e.FullPath))
         Thread.Sleep(500)
         lblLightArray3.BackColor = Color.Black
     End Sub
     Private Sub OnChangeArrayX(ByVal sender As Object, ByVal e As System.IO.FileSystemEventArgs)
         lblLightArrayX.BackColor = Color.Red
+        lblLightArrayX.Refresh()
         lstArrayX.Items.Add(String.Format("{0} - {1} - {2}", DateTime.Now.ToString, e.ChangeType.ToString, e.FullPath))
         Thread.Sleep(500)
         lblLightArrayX.BackColor = Color.Black
     End Sub
     Private Sub OnChangeArray4(ByVal sender As Object, ByVal e As System.IO.FileSystemEventArgs)
         lblLightArray4.BackColor = Color.Red
+        lblLightArray4.Refresh()
         lstArray4.Items.Add(String.Format("{0} - {1} - {2}", DateTime.Now.ToString, e.ChangeType.ToString, e.FullPath))
         Thread.Sleep(500)
         lblLightArray4.BackColor = Color.Black
     End Sub
     Private Sub OnChangeArray5(ByVal sender As Object, ByVal e As System.IO.FileSystemEventArgs)
         lblLightArray5.BackColor = Color.Red
+        lblLightArray5.Refresh()
         lstArray5.Items.Add(String.Format("{0} - {1} - {2}", DateTime.Now.ToString, e.ChangeType.ToString, e.FullPath))
         Thread.Sleep(500)
         lblLightArray5.BackColor = Color.Black
     End Sub
     Private Sub OnChangeArray6(ByVal sender As Object, ByVal e As System.IO.FileSystemEventArgs)
         lblLightArray6.BackColor = Color.Red
+        lblLightArray6.Refresh()
         lstArray6.Items.Add(String.Format("{0} - {1} - {2}", DateTime.Now.ToString, e.ChangeType.ToString, e.FullPath))
         Thread.Sleep(500)
         lblLightArray6.BackColor = Color.Black
     End Sub
     Private Sub OnChangeArray7(ByVal sender As Object, ByVal e As System.IO.FileSystemEventArgs)
         lblLightArray7.BackColor = Color.Red
+        lblLightArray7.Refresh()
         lstArray7.Items.Add(String.Format("{0} - {1} - {2}", DateTime.Now.ToString, e.ChangeType.ToString, e.FullPath))
         Thread.Sleep(500)
         lblLightArray7.BackColor = Color.Black
     End Sub
     Private Sub OnChangeArray8(ByVal sender As Object, ByVal e As System.IO.FileSystemEventArgs)
         lblLightArray8.BackColor = Color.Red
+        lblLightArray8.Refresh()
         lstArray8.Items.Add(String.Format("{0} - {1} - {2}", DateTime.Now.ToString, e.ChangeType.ToString, e.FullPath))
         Thread.Sleep(500)
         lblLightArray8.BackColor = Color.Black
     End Sub
     Private Sub OnChangeArray9(ByVal sender As Object, ByVal e As System.IO.FileSystemEventArgs)
         lblLightArray9.BackColor = Color.Red
+        lblLightArray9.Refresh()
         lstArray9.Items.Add(String.Format("{0} - {1} - {2}", DateTime.Now.ToString, e.ChangeType.ToString, e.FullPath))
         Thread.Sleep(500)
         lblLightArray9.BackColor = Color.Black
@@ -1570,72 +1594,84 @@ OnChangeError:
     ''' </summary>
     Private Sub OnRename(ByVal sender As Object, ByVal e As System.IO.RenamedEventArgs)
         Label1.BackColor = Color.Red
+        Label1.Refresh()
         ListBoxWatcherLog.Items.Add(String.Format("{0} - {1} - {2} to {3}", DateTime.Now.ToString, e.ChangeType.ToString, e.OldFullPath, e.FullPath))
         Thread.Sleep(500)
         Label1.BackColor = Color.Black
     End Sub
     Private Sub OnRenameArray0(ByVal sender As Object, ByVal e As System.IO.RenamedEventArgs)
         lblLightArray0.BackColor = Color.Red
+        lblLightArray0.Refresh()
         lstArray0.Items.Add(String.Format("{0} - {1} - {2} to {3}", DateTime.Now.ToString, e.ChangeType.ToString, e.OldFullPath, e.FullPath))
         Thread.Sleep(500)
         lblLightArray0.BackColor = Color.Black
     End Sub
     Private Sub OnRenameArray1(ByVal sender As Object, ByVal e As System.IO.RenamedEventArgs)
         lblLightArray1.BackColor = Color.Red
+        lblLightArray1.Refresh()
         lstArray1.Items.Add(String.Format("{0} - {1} - {2} to {3}", DateTime.Now.ToString, e.ChangeType.ToString, e.OldFullPath, e.FullPath))
         Thread.Sleep(500)
         lblLightArray1.BackColor = Color.Black
     End Sub
     Private Sub OnRenameArray2(ByVal sender As Object, ByVal e As System.IO.RenamedEventArgs)
         lblLightArray2.BackColor = Color.Red
+        lblLightArray2.Refresh()
         lstArray2.Items.Add(String.Format("{0} - {1} - {2} to {3}", DateTime.Now.ToString, e.ChangeType.ToString, e.OldFullPath, e.FullPath))
         Thread.Sleep(500)
         lblLightArray2.BackColor = Color.Black
     End Sub
     Private Sub OnRenameArray3(ByVal sender As Object, ByVal e As System.IO.RenamedEventArgs)
         lblLightArray3.BackColor = Color.Red
+        lblLightArray3.Refresh()
         lstArray3.Items.Add(String.Format("{0} - {1} - {2} to {3}", DateTime.Now.ToString, e.ChangeType.ToString, e.OldFullPath, e.FullPath))
         Thread.Sleep(500)
         lblLightArray3.BackColor = Color.Black
     End Sub
     Private Sub OnRenameArrayX(ByVal sender As Object, ByVal e As System.IO.RenamedEventArgs)
         lblLightArrayX.BackColor = Color.Red
+        lblLightArrayX.Refresh()
         lstArrayX.Items.Add(String.Format("{0} - {1} - {2} to {3}", DateTime.Now.ToString, e.ChangeType.ToString, e.OldFullPath, e.FullPath))
         Thread.Sleep(500)
         lblLightArrayX.BackColor = Color.Black
     End Sub
     Private Sub OnRenameArray4(ByVal sender As Object, ByVal e As System.IO.RenamedEventArgs)
         lblLightArray4.BackColor = Color.Red
+        lblLightArray4.Refresh()
         lstArray4.Items.Add(String.Format("{0} - {1} - {2} to {3}", DateTime.Now.ToString, e.ChangeType.ToString, e.OldFullPath, e.FullPath))
         Thread.Sleep(500)
         lblLightArray4.BackColor = Color.Black
     End Sub
     Private Sub OnRenameArray5(ByVal sender As Object, ByVal e As System.IO.RenamedEventArgs)
         lblLightArray5.BackColor = Color.Red
+        lblLightArray5.Refresh()
         lstArray5.Items.Add(String.Format("{0} - {1} - {2} to {3}", DateTime.Now.ToString, e.ChangeType.ToString, e.OldFullPath, e.FullPath))
         Thread.Sleep(500)
         lblLightArray5.BackColor = Color.Black
     End Sub
     Private Sub OnRenameArray6(ByVal sender As Object, ByVal e As System.IO.RenamedEventArgs)
         lblLightArray6.BackColor = Color.Red
+        lblLightArray6.Refresh()
         lstArray6.Items.Add(String.Format("{0} - {1} - {2} to {3}", DateTime.Now.ToString, e.ChangeType.ToString, e.OldFullPath, e.FullPath))
         Thread.Sleep(500)
         lblLightArray6.BackColor = Color.Black
     End Sub
     Private Sub OnRenameArray7(ByVal sender As Object, ByVal e As System.IO.RenamedEventArgs)
         lblLightArray7.BackColor = Color.Red
+        lblLightArray7.Refresh()
         lstArray7.Items.Add(String.Format("{0} - {1} - {2} to {3}", DateTime.Now.ToString, e.ChangeType.ToString, e.OldFullPath, e.FullPath))
         Thread.Sleep(500)
         lblLightArray7.BackColor = Color.Black
     End Sub
     Private Sub OnRenameArray8(ByVal sender As Object, ByVal e As System.IO.RenamedEventArgs)
         lblLightArray8.BackColor = Color.Red
+        lblLightArray8.Refresh()
         lstArray8.Items.Add(String.Format("{0} - {1} - {2} to {3}", DateTime.Now.ToString, e.ChangeType.ToString, e.OldFullPath, e.FullPath))
         Thread.Sleep(500)
         lblLightArray8.BackColor = Color.Black
     End Sub
     Private Sub OnRenameArray9(ByVal sender As Object, ByVal e As System.IO.RenamedEventArgs)
         lblLightArray9.BackColor = Color.Red
+        lblLightArray9.Refresh()
         lstArray9.Items.Add(String.Format("{0} - {1} - {2} to {3}", DateTime.Now.ToString, e.ChangeType.ToString, e.OldFullPath, e.FullPath))
         Thread.Sleep(500)
         lblLightArray9.BackColor = Color.Black
@@ -1690,6 +1726,7 @@ OnChangeError:
                     ListBoxWatcherLog.Items.Clear()
 
                     fsw = New IO.FileSystemWatcher
+                    fsw.SynchronizingObject = Me
                     fsw.Path = myStartFolder
                     fsw.Filter = ""
                     fsw.IncludeSubdirectories = True
