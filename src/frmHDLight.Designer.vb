@@ -603,7 +603,7 @@
 		Me.cmdArrayX.Name = "cmdArrayX"
 		Me.cmdArrayX.Size = New System.Drawing.Size(64, 16)
 		Me.cmdArrayX.TabIndex = 20
-		Me.cmdArrayX.Text = "ButtonX"
+		Me.cmdArrayX.Text = "Monitor"
 		Me.cmdArrayX.Visible = False
 		'
 		'Label2
