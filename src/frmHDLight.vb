@@ -1908,9 +1908,9 @@ OnChangeError:
             ' the group, tabs and lists for the new size.
             LightBarON = False
             ' These offsets undo the ones in the Resize handler (group = form - 75 high, - 25
-            ' wide). The form therefore returns to the size the group had before it was collapsed.
-            Me.Height = grpMultiDisk.Height + 75
-            Me.Width = grpMultiDisk.Width + 25
+            ' wide). Both are set at once, so the form returns to the size the group had before it
+            ' was collapsed.
+            Me.Size = New Size(grpMultiDisk.Width + 25, grpMultiDisk.Height + 75)
             cmdLightBar.Text = "Hide Activity"
         End If
     End Sub
