@@ -161,6 +161,9 @@ Path2:
 ReadData_Error:
         Dim errnumber As Integer
         errnumber = Err.Number
+        ' A reader left open here would keep RetainLastLocation from writing the file.
+        If Not (checkpath1 Is Nothing) Then checkpath1.Close()
+        If Not (checkpath2 Is Nothing) Then checkpath2.Close()
         ' Error 53 is file not found. On a first run neither file exists yet, so the default
         ' position is kept without a message. Other errors, such as non-numeric text in a file,
         ' are reported.

@@ -57,7 +57,7 @@ Public Class ErrorPathTests
     End Sub
 
     <Fact>
-    Public Sub Location_NoFilesIsSilentAndUnreadableTextIsReported()
+    Public Sub Location_NoFilesIsSilentAndUnreadableTextIsReportedThenSavedOver()
         Dim f As frmHDLight = Loaded()
         Try
             Assert.Empty(Shown)
@@ -67,6 +67,10 @@ Public Class ErrorPathTests
             f.ReadLastRetainedLocation()
             Assert.Equal(before, f.Location)
             Assert.StartsWith("Read Data failed|ReadData Error: 13 ", Assert.Single(Shown))
+            f.Close()
+            Assert.Equal(f.Left.ToString(), File.ReadAllText(Path.Combine(Application.StartupPath, "LocL")))
+            Assert.Equal(f.Top.ToString(), File.ReadAllText(Path.Combine(Application.StartupPath, "LocT")))
+            Assert.Single(Shown)
         Finally
             Shut(f)
         End Try
