@@ -1423,83 +1423,83 @@ OnChangeError:
     End Sub
     ''' <summary>
     ''' Per-drive flash: red for 500 ms while the entry is added to that drive's list, then back to
-    ''' black.
+    ''' black. The pause is awaited, so the form handles further events and clicks meanwhile.
     ''' </summary>
-    Private Sub OnChangeArray0(ByVal sender As Object, ByVal e As System.IO.FileSystemEventArgs)
+    Private Async Sub OnChangeArray0(ByVal sender As Object, ByVal e As System.IO.FileSystemEventArgs)
         lblLightArray0.BackColor = Color.Red
         lblLightArray0.Refresh()
         lstArray0.Items.Add(String.Format("{0} - {1} - {2}", DateTime.Now.ToString, e.ChangeType.ToString, e.FullPath))
-        Thread.Sleep(500)
+        Await Task.Delay(500)
         lblLightArray0.BackColor = Color.Black
     End Sub
-    Private Sub OnChangeArray1(ByVal sender As Object, ByVal e As System.IO.FileSystemEventArgs)
+    Private Async Sub OnChangeArray1(ByVal sender As Object, ByVal e As System.IO.FileSystemEventArgs)
         lblLightArray1.BackColor = Color.Red
         lblLightArray1.Refresh()
         lstArray1.Items.Add(String.Format("{0} - {1} - {2}", DateTime.Now.ToString, e.ChangeType.ToString, e.FullPath))
-        Thread.Sleep(500)
+        Await Task.Delay(500)
         lblLightArray1.BackColor = Color.Black
     End Sub
-    Private Sub OnChangeArray2(ByVal sender As Object, ByVal e As System.IO.FileSystemEventArgs)
+    Private Async Sub OnChangeArray2(ByVal sender As Object, ByVal e As System.IO.FileSystemEventArgs)
         lblLightArray2.BackColor = Color.Red
         lblLightArray2.Refresh()
         lstArray2.Items.Add(String.Format("{0} - {1} - {2}", DateTime.Now.ToString, e.ChangeType.ToString, e.FullPath))
-        Thread.Sleep(500)
+        Await Task.Delay(500)
         lblLightArray2.BackColor = Color.Black
     End Sub
-    Private Sub OnChangeArray3(ByVal sender As Object, ByVal e As System.IO.FileSystemEventArgs)
+    Private Async Sub OnChangeArray3(ByVal sender As Object, ByVal e As System.IO.FileSystemEventArgs)
         lblLightArray3.BackColor = Color.Red
         lblLightArray3.Refresh()
         lstArray3.Items.Add(String.Format("{0} - {1} - {2}", DateTime.Now.ToString, e.ChangeType.ToString, e.FullPath))
-        Thread.Sleep(500)
+        Await Task.Delay(500)
         lblLightArray3.BackColor = Color.Black
     End Sub
-    Private Sub OnChangeArrayX(ByVal sender As Object, ByVal e As System.IO.FileSystemEventArgs)
+    Private Async Sub OnChangeArrayX(ByVal sender As Object, ByVal e As System.IO.FileSystemEventArgs)
         lblLightArrayX.BackColor = Color.Red
         lblLightArrayX.Refresh()
         lstArrayX.Items.Add(String.Format("{0} - {1} - {2}", DateTime.Now.ToString, e.ChangeType.ToString, e.FullPath))
-        Thread.Sleep(500)
+        Await Task.Delay(500)
         lblLightArrayX.BackColor = Color.Black
     End Sub
-    Private Sub OnChangeArray4(ByVal sender As Object, ByVal e As System.IO.FileSystemEventArgs)
+    Private Async Sub OnChangeArray4(ByVal sender As Object, ByVal e As System.IO.FileSystemEventArgs)
         lblLightArray4.BackColor = Color.Red
         lblLightArray4.Refresh()
         lstArray4.Items.Add(String.Format("{0} - {1} - {2}", DateTime.Now.ToString, e.ChangeType.ToString, e.FullPath))
-        Thread.Sleep(500)
+        Await Task.Delay(500)
         lblLightArray4.BackColor = Color.Black
     End Sub
-    Private Sub OnChangeArray5(ByVal sender As Object, ByVal e As System.IO.FileSystemEventArgs)
+    Private Async Sub OnChangeArray5(ByVal sender As Object, ByVal e As System.IO.FileSystemEventArgs)
         lblLightArray5.BackColor = Color.Red
         lblLightArray5.Refresh()
         lstArray5.Items.Add(String.Format("{0} - {1} - {2}", DateTime.Now.ToString, e.ChangeType.ToString, e.FullPath))
-        Thread.Sleep(500)
+        Await Task.Delay(500)
         lblLightArray5.BackColor = Color.Black
     End Sub
-    Private Sub OnChangeArray6(ByVal sender As Object, ByVal e As System.IO.FileSystemEventArgs)
+    Private Async Sub OnChangeArray6(ByVal sender As Object, ByVal e As System.IO.FileSystemEventArgs)
         lblLightArray6.BackColor = Color.Red
         lblLightArray6.Refresh()
         lstArray6.Items.Add(String.Format("{0} - {1} - {2}", DateTime.Now.ToString, e.ChangeType.ToString, e.FullPath))
-        Thread.Sleep(500)
+        Await Task.Delay(500)
         lblLightArray6.BackColor = Color.Black
     End Sub
-    Private Sub OnChangeArray7(ByVal sender As Object, ByVal e As System.IO.FileSystemEventArgs)
+    Private Async Sub OnChangeArray7(ByVal sender As Object, ByVal e As System.IO.FileSystemEventArgs)
         lblLightArray7.BackColor = Color.Red
         lblLightArray7.Refresh()
         lstArray7.Items.Add(String.Format("{0} - {1} - {2}", DateTime.Now.ToString, e.ChangeType.ToString, e.FullPath))
-        Thread.Sleep(500)
+        Await Task.Delay(500)
         lblLightArray7.BackColor = Color.Black
     End Sub
-    Private Sub OnChangeArray8(ByVal sender As Object, ByVal e As System.IO.FileSystemEventArgs)
+    Private Async Sub OnChangeArray8(ByVal sender As Object, ByVal e As System.IO.FileSystemEventArgs)
         lblLightArray8.BackColor = Color.Red
         lblLightArray8.Refresh()
         lstArray8.Items.Add(String.Format("{0} - {1} - {2}", DateTime.Now.ToString, e.ChangeType.ToString, e.FullPath))
-        Thread.Sleep(500)
+        Await Task.Delay(500)
         lblLightArray8.BackColor = Color.Black
     End Sub
-    Private Sub OnChangeArray9(ByVal sender As Object, ByVal e As System.IO.FileSystemEventArgs)
+    Private Async Sub OnChangeArray9(ByVal sender As Object, ByVal e As System.IO.FileSystemEventArgs)
         lblLightArray9.BackColor = Color.Red
         lblLightArray9.Refresh()
         lstArray9.Items.Add(String.Format("{0} - {1} - {2}", DateTime.Now.ToString, e.ChangeType.ToString, e.FullPath))
-        Thread.Sleep(500)
+        Await Task.Delay(500)
         lblLightArray9.BackColor = Color.Black
     End Sub
 
@@ -1507,87 +1507,87 @@ OnChangeError:
     ''' Watcher errors only add the exception message to the log. The light is not set red, only
     ''' reset to black after the pause.
     ''' </summary>
-    Private Sub OnError(ByVal sender As Object, ByVal e As System.IO.ErrorEventArgs)
+    Private Async Sub OnError(ByVal sender As Object, ByVal e As System.IO.ErrorEventArgs)
         ListBoxWatcherLog.Items.Add(String.Format("{0} - {1}", DateTime.Now.ToString, e.GetException.Message))
 
-        Thread.Sleep(500)
+        Await Task.Delay(500)
         Label1.BackColor = Color.Black
 
     End Sub
-    Private Sub OnErrorArray0(ByVal sender As Object, ByVal e As System.IO.ErrorEventArgs)
+    Private Async Sub OnErrorArray0(ByVal sender As Object, ByVal e As System.IO.ErrorEventArgs)
         lstArray0.Items.Add(String.Format("{0} - {1}", DateTime.Now.ToString, e.GetException.Message))
 
-        Thread.Sleep(500)
+        Await Task.Delay(500)
         lblLightArray0.BackColor = Color.Black
 
     End Sub
-    Private Sub OnErrorArray1(ByVal sender As Object, ByVal e As System.IO.ErrorEventArgs)
+    Private Async Sub OnErrorArray1(ByVal sender As Object, ByVal e As System.IO.ErrorEventArgs)
         lstArray1.Items.Add(String.Format("{0} - {1}", DateTime.Now.ToString, e.GetException.Message))
 
-        Thread.Sleep(500)
+        Await Task.Delay(500)
         lblLightArray1.BackColor = Color.Black
 
     End Sub
-    Private Sub OnErrorArray2(ByVal sender As Object, ByVal e As System.IO.ErrorEventArgs)
+    Private Async Sub OnErrorArray2(ByVal sender As Object, ByVal e As System.IO.ErrorEventArgs)
         lstArray2.Items.Add(String.Format("{0} - {1}", DateTime.Now.ToString, e.GetException.Message))
 
-        Thread.Sleep(500)
+        Await Task.Delay(500)
         lblLightArray2.BackColor = Color.Black
 
     End Sub
-    Private Sub OnErrorArray3(ByVal sender As Object, ByVal e As System.IO.ErrorEventArgs)
+    Private Async Sub OnErrorArray3(ByVal sender As Object, ByVal e As System.IO.ErrorEventArgs)
         lstArray3.Items.Add(String.Format("{0} - {1}", DateTime.Now.ToString, e.GetException.Message))
 
-        Thread.Sleep(500)
+        Await Task.Delay(500)
         lblLightArray3.BackColor = Color.Black
 
     End Sub
-    Private Sub OnErrorArrayX(ByVal sender As Object, ByVal e As System.IO.ErrorEventArgs)
+    Private Async Sub OnErrorArrayX(ByVal sender As Object, ByVal e As System.IO.ErrorEventArgs)
         lstArrayX.Items.Add(String.Format("{0} - {1}", DateTime.Now.ToString, e.GetException.Message))
 
-        Thread.Sleep(500)
+        Await Task.Delay(500)
         lblLightArrayX.BackColor = Color.Black
 
     End Sub
-    Private Sub OnErrorArray4(ByVal sender As Object, ByVal e As System.IO.ErrorEventArgs)
+    Private Async Sub OnErrorArray4(ByVal sender As Object, ByVal e As System.IO.ErrorEventArgs)
         lstArray4.Items.Add(String.Format("{0} - {1}", DateTime.Now.ToString, e.GetException.Message))
 
-        Thread.Sleep(500)
+        Await Task.Delay(500)
         lblLightArray4.BackColor = Color.Black
 
     End Sub
-    Private Sub OnErrorArray5(ByVal sender As Object, ByVal e As System.IO.ErrorEventArgs)
+    Private Async Sub OnErrorArray5(ByVal sender As Object, ByVal e As System.IO.ErrorEventArgs)
         lstArray5.Items.Add(String.Format("{0} - {1}", DateTime.Now.ToString, e.GetException.Message))
 
-        Thread.Sleep(500)
+        Await Task.Delay(500)
         lblLightArray5.BackColor = Color.Black
 
     End Sub
-    Private Sub OnErrorArray6(ByVal sender As Object, ByVal e As System.IO.ErrorEventArgs)
+    Private Async Sub OnErrorArray6(ByVal sender As Object, ByVal e As System.IO.ErrorEventArgs)
         lstArray6.Items.Add(String.Format("{0} - {1}", DateTime.Now.ToString, e.GetException.Message))
 
-        Thread.Sleep(500)
+        Await Task.Delay(500)
         lblLightArray6.BackColor = Color.Black
 
     End Sub
-    Private Sub OnErrorArray7(ByVal sender As Object, ByVal e As System.IO.ErrorEventArgs)
+    Private Async Sub OnErrorArray7(ByVal sender As Object, ByVal e As System.IO.ErrorEventArgs)
         lstArray7.Items.Add(String.Format("{0} - {1}", DateTime.Now.ToString, e.GetException.Message))
 
-        Thread.Sleep(500)
+        Await Task.Delay(500)
         lblLightArray7.BackColor = Color.Black
 
     End Sub
-    Private Sub OnErrorArray8(ByVal sender As Object, ByVal e As System.IO.ErrorEventArgs)
+    Private Async Sub OnErrorArray8(ByVal sender As Object, ByVal e As System.IO.ErrorEventArgs)
         lstArray8.Items.Add(String.Format("{0} - {1}", DateTime.Now.ToString, e.GetException.Message))
 
-        Thread.Sleep(500)
+        Await Task.Delay(500)
         lblLightArray8.BackColor = Color.Black
 
     End Sub
-    Private Sub OnErrorArray9(ByVal sender As Object, ByVal e As System.IO.ErrorEventArgs)
+    Private Async Sub OnErrorArray9(ByVal sender As Object, ByVal e As System.IO.ErrorEventArgs)
         lstArray9.Items.Add(String.Format("{0} - {1}", DateTime.Now.ToString, e.GetException.Message))
 
-        Thread.Sleep(500)
+        Await Task.Delay(500)
         lblLightArray9.BackColor = Color.Black
 
     End Sub
@@ -1595,88 +1595,88 @@ OnChangeError:
     ''' Renames log both paths, for example "&lt;time&gt; - Renamed - C:\a.txt to C:\b.txt". The
     ''' light ends black here, whereas OnChange ends blue.
     ''' </summary>
-    Private Sub OnRename(ByVal sender As Object, ByVal e As System.IO.RenamedEventArgs)
+    Private Async Sub OnRename(ByVal sender As Object, ByVal e As System.IO.RenamedEventArgs)
         Label1.BackColor = Color.Red
         Label1.Refresh()
         ListBoxWatcherLog.Items.Add(String.Format("{0} - {1} - {2} to {3}", DateTime.Now.ToString, e.ChangeType.ToString, e.OldFullPath, e.FullPath))
-        Thread.Sleep(500)
+        Await Task.Delay(500)
         Label1.BackColor = Color.Black
     End Sub
-    Private Sub OnRenameArray0(ByVal sender As Object, ByVal e As System.IO.RenamedEventArgs)
+    Private Async Sub OnRenameArray0(ByVal sender As Object, ByVal e As System.IO.RenamedEventArgs)
         lblLightArray0.BackColor = Color.Red
         lblLightArray0.Refresh()
         lstArray0.Items.Add(String.Format("{0} - {1} - {2} to {3}", DateTime.Now.ToString, e.ChangeType.ToString, e.OldFullPath, e.FullPath))
-        Thread.Sleep(500)
+        Await Task.Delay(500)
         lblLightArray0.BackColor = Color.Black
     End Sub
-    Private Sub OnRenameArray1(ByVal sender As Object, ByVal e As System.IO.RenamedEventArgs)
+    Private Async Sub OnRenameArray1(ByVal sender As Object, ByVal e As System.IO.RenamedEventArgs)
         lblLightArray1.BackColor = Color.Red
         lblLightArray1.Refresh()
         lstArray1.Items.Add(String.Format("{0} - {1} - {2} to {3}", DateTime.Now.ToString, e.ChangeType.ToString, e.OldFullPath, e.FullPath))
-        Thread.Sleep(500)
+        Await Task.Delay(500)
         lblLightArray1.BackColor = Color.Black
     End Sub
-    Private Sub OnRenameArray2(ByVal sender As Object, ByVal e As System.IO.RenamedEventArgs)
+    Private Async Sub OnRenameArray2(ByVal sender As Object, ByVal e As System.IO.RenamedEventArgs)
         lblLightArray2.BackColor = Color.Red
         lblLightArray2.Refresh()
         lstArray2.Items.Add(String.Format("{0} - {1} - {2} to {3}", DateTime.Now.ToString, e.ChangeType.ToString, e.OldFullPath, e.FullPath))
-        Thread.Sleep(500)
+        Await Task.Delay(500)
         lblLightArray2.BackColor = Color.Black
     End Sub
-    Private Sub OnRenameArray3(ByVal sender As Object, ByVal e As System.IO.RenamedEventArgs)
+    Private Async Sub OnRenameArray3(ByVal sender As Object, ByVal e As System.IO.RenamedEventArgs)
         lblLightArray3.BackColor = Color.Red
         lblLightArray3.Refresh()
         lstArray3.Items.Add(String.Format("{0} - {1} - {2} to {3}", DateTime.Now.ToString, e.ChangeType.ToString, e.OldFullPath, e.FullPath))
-        Thread.Sleep(500)
+        Await Task.Delay(500)
         lblLightArray3.BackColor = Color.Black
     End Sub
-    Private Sub OnRenameArrayX(ByVal sender As Object, ByVal e As System.IO.RenamedEventArgs)
+    Private Async Sub OnRenameArrayX(ByVal sender As Object, ByVal e As System.IO.RenamedEventArgs)
         lblLightArrayX.BackColor = Color.Red
         lblLightArrayX.Refresh()
         lstArrayX.Items.Add(String.Format("{0} - {1} - {2} to {3}", DateTime.Now.ToString, e.ChangeType.ToString, e.OldFullPath, e.FullPath))
-        Thread.Sleep(500)
+        Await Task.Delay(500)
         lblLightArrayX.BackColor = Color.Black
     End Sub
-    Private Sub OnRenameArray4(ByVal sender As Object, ByVal e As System.IO.RenamedEventArgs)
+    Private Async Sub OnRenameArray4(ByVal sender As Object, ByVal e As System.IO.RenamedEventArgs)
         lblLightArray4.BackColor = Color.Red
         lblLightArray4.Refresh()
         lstArray4.Items.Add(String.Format("{0} - {1} - {2} to {3}", DateTime.Now.ToString, e.ChangeType.ToString, e.OldFullPath, e.FullPath))
-        Thread.Sleep(500)
+        Await Task.Delay(500)
         lblLightArray4.BackColor = Color.Black
     End Sub
-    Private Sub OnRenameArray5(ByVal sender As Object, ByVal e As System.IO.RenamedEventArgs)
+    Private Async Sub OnRenameArray5(ByVal sender As Object, ByVal e As System.IO.RenamedEventArgs)
         lblLightArray5.BackColor = Color.Red
         lblLightArray5.Refresh()
         lstArray5.Items.Add(String.Format("{0} - {1} - {2} to {3}", DateTime.Now.ToString, e.ChangeType.ToString, e.OldFullPath, e.FullPath))
-        Thread.Sleep(500)
+        Await Task.Delay(500)
         lblLightArray5.BackColor = Color.Black
     End Sub
-    Private Sub OnRenameArray6(ByVal sender As Object, ByVal e As System.IO.RenamedEventArgs)
+    Private Async Sub OnRenameArray6(ByVal sender As Object, ByVal e As System.IO.RenamedEventArgs)
         lblLightArray6.BackColor = Color.Red
         lblLightArray6.Refresh()
         lstArray6.Items.Add(String.Format("{0} - {1} - {2} to {3}", DateTime.Now.ToString, e.ChangeType.ToString, e.OldFullPath, e.FullPath))
-        Thread.Sleep(500)
+        Await Task.Delay(500)
         lblLightArray6.BackColor = Color.Black
     End Sub
-    Private Sub OnRenameArray7(ByVal sender As Object, ByVal e As System.IO.RenamedEventArgs)
+    Private Async Sub OnRenameArray7(ByVal sender As Object, ByVal e As System.IO.RenamedEventArgs)
         lblLightArray7.BackColor = Color.Red
         lblLightArray7.Refresh()
         lstArray7.Items.Add(String.Format("{0} - {1} - {2} to {3}", DateTime.Now.ToString, e.ChangeType.ToString, e.OldFullPath, e.FullPath))
-        Thread.Sleep(500)
+        Await Task.Delay(500)
         lblLightArray7.BackColor = Color.Black
     End Sub
-    Private Sub OnRenameArray8(ByVal sender As Object, ByVal e As System.IO.RenamedEventArgs)
+    Private Async Sub OnRenameArray8(ByVal sender As Object, ByVal e As System.IO.RenamedEventArgs)
         lblLightArray8.BackColor = Color.Red
         lblLightArray8.Refresh()
         lstArray8.Items.Add(String.Format("{0} - {1} - {2} to {3}", DateTime.Now.ToString, e.ChangeType.ToString, e.OldFullPath, e.FullPath))
-        Thread.Sleep(500)
+        Await Task.Delay(500)
         lblLightArray8.BackColor = Color.Black
     End Sub
-    Private Sub OnRenameArray9(ByVal sender As Object, ByVal e As System.IO.RenamedEventArgs)
+    Private Async Sub OnRenameArray9(ByVal sender As Object, ByVal e As System.IO.RenamedEventArgs)
         lblLightArray9.BackColor = Color.Red
         lblLightArray9.Refresh()
         lstArray9.Items.Add(String.Format("{0} - {1} - {2} to {3}", DateTime.Now.ToString, e.ChangeType.ToString, e.OldFullPath, e.FullPath))
-        Thread.Sleep(500)
+        Await Task.Delay(500)
         lblLightArray9.BackColor = Color.Black
     End Sub
     Private Sub cmdDrives_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDrives.Click

@@ -167,8 +167,18 @@ Public Class JobTests
             Dim name As String = Path.Combine(DriveD, "tab.txt")
             File.WriteAllText(name, "a")
             Assert.True(Logged(tab.Log, " - Created - " & name))
+            Assert.True(Until(Function() lights.Count >= 2))
             Assert.Equal({Color.Red, Color.Black}, lights.Take(2).Select(Function(c) c.Key))
             Assert.InRange(lights(1).Value - lights(0).Value, 450, 5000)
+            ' A burst is logged as it comes: no half-second light holds back the next entry.
+            Dim burst() As String = {"b1", "b2", "b3", "b4"}.Select(Function(b) Path.Combine(DriveD, b)).ToArray()
+            Dim clock As Stopwatch = Stopwatch.StartNew()
+            For Each b As String In burst
+                File.WriteAllText(b, "b")
+            Next
+            Assert.True(Until(Function() burst.All(Function(b) tab.Log.Items.Cast(Of Object).Any(Function(x) x.ToString().EndsWith(" - Created - " & b)))))
+            Assert.InRange(clock.ElapsedMilliseconds, 0, 1500)
+            Array.ForEach(burst, AddressOf File.Delete)
             Directory.CreateDirectory(Path.Combine(DriveD, "r1"))
             Pump(1500)
             Directory.Move(Path.Combine(DriveD, "r1"), Path.Combine(DriveD, "r2"))
@@ -195,6 +205,7 @@ Public Class JobTests
             Dim name As String = Path.Combine(DriveD, "x.txt")
             File.WriteAllText(name, "a")
             Assert.True(Logged(f.lstArrayX, " - Created - " & name))
+            Assert.True(Until(Function() lights.Count >= 2))
             Assert.Equal({Color.Red, Color.Black}, lights.Take(2).Select(Function(c) c.Key))
             File.Delete(name)
             Assert.True(Logged(f.lstArrayX, " - Deleted - " & name))
