@@ -6,7 +6,7 @@ Imports System.ComponentModel
 Public Class frmHDLight
     ''' <summary>
     ''' While True, closing the window hides it to the tray. Load sets it, and only the Exit menu
-    ''' item clears it.
+    ''' item (through btnEnd_Click) clears it.
     ''' </summary>
     Public myHideForm1 As Boolean
     Private TrayContextMenu As New ContextMenu
@@ -794,6 +794,8 @@ ReadData_Error:
                 ' designer placed it. Each button and list therefore lives on the tab for its
                 ' drive.
                 TabControl1.TabPages(0).Controls.Add(cmdArray0)
+                ' A watch that this button ran stops here, so the "Monitor" caption holds true.
+                If Not (fsw0 Is Nothing) Then fsw0.Dispose()
                 cmdArray0.Text = "Monitor"
                 cmdArray0.Left = 10
                 cmdArray0.Top = 10
@@ -819,6 +821,7 @@ ReadData_Error:
                 lstArray1.Visible = True
                 lblLightArray1.Visible = True
                 TabControl1.TabPages(1).Controls.Add(cmdArray1)
+                If Not (fsw1 Is Nothing) Then fsw1.Dispose()
                 cmdArray1.Text = "Monitor"
                 cmdArray1.Left = 10
                 cmdArray1.Top = 10
@@ -838,6 +841,7 @@ ReadData_Error:
                 lstArray2.Visible = True
                 lblLightArray2.Visible = True
                 TabControl1.TabPages(2).Controls.Add(cmdArray2)
+                If Not (fsw2 Is Nothing) Then fsw2.Dispose()
                 cmdArray2.Text = "Monitor"
                 cmdArray2.Left = 10
                 cmdArray2.Top = 10
@@ -858,6 +862,7 @@ ReadData_Error:
                 lstArray3.Visible = True
                 lblLightArray3.Visible = True
                 TabControl1.TabPages(3).Controls.Add(cmdArray3)
+                If Not (fsw3 Is Nothing) Then fsw3.Dispose()
                 cmdArray3.Text = "Monitor"
                 cmdArray3.Left = 10
                 cmdArray3.Top = 10
@@ -877,6 +882,7 @@ ReadData_Error:
                 lstArray4.Visible = True
                 lblLightArray4.Visible = True
                 TabControl1.TabPages(4).Controls.Add(cmdArray4)
+                If Not (fsw4 Is Nothing) Then fsw4.Dispose()
                 cmdArray4.Text = "Monitor"
                 cmdArray4.Left = 10
                 cmdArray4.Top = 10
@@ -897,6 +903,7 @@ ReadData_Error:
                 lstArray5.Visible = True
                 lblLightArray5.Visible = True
                 TabControl1.TabPages(5).Controls.Add(cmdArray5)
+                If Not (fsw5 Is Nothing) Then fsw5.Dispose()
                 cmdArray5.Text = "Monitor"
                 cmdArray5.Left = 10
                 cmdArray5.Top = 10
@@ -916,6 +923,7 @@ ReadData_Error:
                 lstArray6.Visible = True
                 lblLightArray6.Visible = True
                 TabControl1.TabPages(6).Controls.Add(cmdArray6)
+                If Not (fsw6 Is Nothing) Then fsw6.Dispose()
                 cmdArray6.Text = "Monitor"
                 cmdArray6.Left = 10
                 cmdArray6.Top = 10
@@ -935,6 +943,7 @@ ReadData_Error:
                 lstArray7.Visible = True
                 lblLightArray7.Visible = True
                 TabControl1.TabPages(7).Controls.Add(cmdArray7)
+                If Not (fsw7 Is Nothing) Then fsw7.Dispose()
                 cmdArray7.Text = "Monitor"
                 cmdArray7.Left = 10
                 cmdArray7.Top = 10
@@ -954,6 +963,7 @@ ReadData_Error:
                 lstArray8.Visible = True
                 lblLightArray8.Visible = True
                 TabControl1.TabPages(8).Controls.Add(cmdArray8)
+                If Not (fsw8 Is Nothing) Then fsw8.Dispose()
                 cmdArray8.Text = "Monitor"
                 cmdArray8.Left = 10
                 cmdArray8.Top = 10
@@ -973,6 +983,7 @@ ReadData_Error:
                 lstArray9.Visible = True
                 lblLightArray9.Visible = True
                 TabControl1.TabPages(9).Controls.Add(cmdArray9)
+                If Not (fsw9 Is Nothing) Then fsw9.Dispose()
                 cmdArray9.Text = "Monitor"
                 cmdArray9.Left = 10
                 cmdArray9.Top = 10
@@ -997,9 +1008,9 @@ ReadData_Error:
     End Sub
 
     ''' <summary>
-    ''' This is the only tray path that really quits. btnEnd_Click calls Application.Exit. While
-    ''' myHideForm1 is still True, FormClosing cancels that close, so the End statement below is
-    ''' what stops the process.
+    ''' This is the only tray path that really quits. btnEnd_Click clears myHideForm1 and calls
+    ''' Application.Exit, so FormClosing lets that close through; the End statement below then
+    ''' stops the process.
     ''' </summary>
     Private Sub mnuExit_click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         btnEnd_Click(sender, Nothing)
@@ -2000,6 +2011,7 @@ OnChangeError:
     End Sub
 
     Private Sub btnEnd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEnd.Click
+        myHideForm1 = False
         Application.Exit()
 
     End Sub
