@@ -122,8 +122,6 @@ Path2:
         '''''''''''
 
 SaveData_Error:
-        Dim errnumber As Integer
-        errnumber = Err.Number
         MsgBox("SaveData Error: " & Err.Number & " " & Err.Description, MsgBoxStyle.Exclamation, "Save Data failed")
 
     End Sub
@@ -1184,12 +1182,9 @@ ReadData_Error:
         Me.Visible = False
         Dim myStartFolder As String
 
-        Dim hWnd As IntPtr
-
-        hWnd = Me.Handle
         ' With SWP_NOMOVE Or SWP_NOSIZE (2 Or 1 = 3) the x, y, cx and cy zeros are ignored. Only
         ' the z-order changes, to topmost, so the window keeps the location just read from disk.
-        Dim rtn As Int32 = SetWindowPos(hWnd.ToInt32, HWND_TOPMOST, 0, 0, 0, 0, SWP_NOMOVE Or SWP_NOSIZE)
+        SetWindowPos(Me.Handle.ToInt32, HWND_TOPMOST, 0, 0, 0, 0, SWP_NOMOVE Or SWP_NOSIZE)
         ' This must run before GetDrives and the sizing below. Only Left and Top are restored; the
         ' size is always reset to the compact 145 x 193.
         ReadLastRetainedLocation()
@@ -1294,10 +1289,9 @@ ReadData_Error:
         grpDriveCActivity.Top = Label2.Top
 
         'Keep window on top/Set always On top
-        hWnd = Me.Handle
         ' Topmost is applied again after load has resized the form and started the single-disk
         ' watcher.
-        rtn = SetWindowPos(hWnd.ToInt32, HWND_TOPMOST, 0, 0, 0, 0, SWP_NOMOVE Or SWP_NOSIZE)
+        SetWindowPos(Me.Handle.ToInt32, HWND_TOPMOST, 0, 0, 0, 0, SWP_NOMOVE Or SWP_NOSIZE)
 
         'Populate popup menu with Restore command
         TrayContextMenu.MenuItems.Add("&About", New EventHandler(AddressOf Me.cmdAbout_Click))
