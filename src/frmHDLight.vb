@@ -96,27 +96,27 @@ Public Class frmHDLight
         On Error GoTo SaveData_Error
 Path1:
         Dim path As String = Application.StartupPath
-        Dim fileCopy As String
+        Dim fileWrite As String
 
         'Save Left Location of previous window
-        fileCopy = path & "\LocL"
-        Dim checkpath1 = New System.IO.StreamWriter(fileCopy)
+        fileWrite = path & "\LocL"
+        Dim writerL = New System.IO.StreamWriter(fileWrite)
         Dim LocationL As String
         ' Assigning the Integer position to a String stores its decimal text.
         LocationL = Me.Left
-        checkpath1.Write(LocationL)
-        checkpath1.Flush()
-        checkpath1.Close()
+        writerL.Write(LocationL)
+        writerL.Flush()
+        writerL.Close()
 
 Path2:
         'Save Top Location of previous window
-        fileCopy = path & "\LocT"
-        Dim checkpath2 = New System.IO.StreamWriter(fileCopy)
+        fileWrite = path & "\LocT"
+        Dim writerT = New System.IO.StreamWriter(fileWrite)
         Dim LocationT As String
         LocationT = Me.Top
-        checkpath2.Write(LocationT)
-        checkpath2.Flush()
-        checkpath2.Close()
+        writerT.Write(LocationT)
+        writerT.Flush()
+        writerT.Close()
 
         Exit Sub
         '''''''''''
@@ -140,19 +140,19 @@ Path1:
 
         'Read Left location and set
         fileRead = path & "\LocL"
-        Dim checkpath1 As New IO.StreamReader(fileRead)
+        Dim readerL As New IO.StreamReader(fileRead)
         Dim LocationL As String
-        LocationL = checkpath1.ReadLine.ToString
+        LocationL = readerL.ReadLine.ToString
         Me.Left = LocationL
-        checkpath1.Close()
+        readerL.Close()
 Path2:
         'Read Top location
         fileRead = path & "\LocT"
-        Dim checkpath2 As New IO.StreamReader(fileRead)
+        Dim readerT As New IO.StreamReader(fileRead)
         Dim LocationT As String
-        LocationT = checkpath2.ReadLine.ToString
+        LocationT = readerT.ReadLine.ToString
         Me.Top = LocationT
-        checkpath2.Close()
+        readerT.Close()
 
         Exit Sub
         '''''''''''
@@ -160,8 +160,8 @@ ReadData_Error:
         Dim errnumber As Integer
         errnumber = Err.Number
         ' A reader left open here would keep RetainLastLocation from writing the file.
-        If Not (checkpath1 Is Nothing) Then checkpath1.Close()
-        If Not (checkpath2 Is Nothing) Then checkpath2.Close()
+        If Not (readerL Is Nothing) Then readerL.Close()
+        If Not (readerT Is Nothing) Then readerT.Close()
         ' Error 53 is file not found. On a first run neither file exists yet, so the default
         ' position is kept without a message. Other errors, such as non-numeric text in a file,
         ' are reported.
